@@ -25,7 +25,7 @@ Public Class Tray
         oRead.ReadLine()  'discard multplier
         clockgen = oRead.ReadLine  'clock gen
         oRead.Close()
-        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 13, 3) & "-cg[" & clockgen & "]"
+        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 13, 3) & " -cg[" & clockgen & "]"
         Shell(setfsb, AppWinStyle.NormalFocus, False)
 STOCK:
     End Sub
@@ -47,7 +47,7 @@ STOCK:
         oRead.ReadLine()  'discard multplier
         clockgen = oRead.ReadLine  'clock gen
         oRead.Close()
-        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 9, 3) & "-cg[" & clockgen & "]"
+        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 9, 3) & " -cg[" & clockgen & "]"
         Shell(setfsb, AppWinStyle.NormalFocus, False)
 LOW:
     End Sub
@@ -61,7 +61,7 @@ LOW:
         oRead.ReadLine()  'discard multplier
         clockgen = oRead.ReadLine  'clock gen
         oRead.Close()
-        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 5, 3) & "-cg[" & clockgen & "]"
+        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 5, 3) & " -cg[" & clockgen & "]"
         Shell(setfsb, AppWinStyle.NormalFocus, False)
 MED:
     End Sub
@@ -75,7 +75,7 @@ MED:
         oRead.ReadLine()  'discard multplier
         clockgen = oRead.ReadLine  'clock gen
         oRead.Close()
-        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 1, 3) & "-cg[" & clockgen & "]"
+        setfsb = Application.StartupPath & "\setfsb.exe -w00 -q -s" & Mid(setfsb, 1, 3) & " -cg[" & clockgen & "]"
         Shell(setfsb, AppWinStyle.NormalFocus, False)
 HIGH:
     End Sub
@@ -440,7 +440,7 @@ HIGH:
         settings.TopMost = False
     End Sub
 
-    Private Sub LowLanToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LowLanToolStripMenuItem1.Click
+    Private Sub LowLanToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LowLanToolStripMenuItem.Click
         'low lanparty
         On Error GoTo LanPartyL
         ContextMenuStrip1.Close()

@@ -40,7 +40,18 @@ Module WindowsTools
                     result = 1
                 End If
         End Select
-        File.AppendAllText(Path.Combine(folder, name & ".log"), (name & " " & record).Trim() & Environment.NewLine)
+        ' The program starts some of these at once, so a lock file keeps their lines whole.
+        Dim log As String = Path.Combine(folder, name & ".log")
+        Do
+            Try
+                File.Open(log & ".lock", FileMode.CreateNew).Dispose()
+                Exit Do
+            Catch ex As IOException
+                Threading.Thread.Sleep(20)
+            End Try
+        Loop
+        File.AppendAllText(log, (name & " " & record).Trim() & Environment.NewLine)
+        File.Delete(log & ".lock")
         Return result
     End Function
 
