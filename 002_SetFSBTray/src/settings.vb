@@ -234,7 +234,7 @@ Public Class settings
             If sep2 = 5 Then
                 Tray.ToolStripSeparator2.Visible = False
             Else
-                Tray.ToolStripSeparator1.Visible = True
+                Tray.ToolStripSeparator2.Visible = True
             End If
 
             oWrite.WriteLine(lowlanchk)
@@ -416,7 +416,7 @@ Public Class settings
             If sep2 = 5 Then
                 Tray.ToolStripSeparator2.Visible = False
             Else
-                Tray.ToolStripSeparator1.Visible = True
+                Tray.ToolStripSeparator2.Visible = True
             End If
         End If
 ex:
@@ -835,12 +835,12 @@ ex:
         'Setup Machine and Scripts folders if they dont exist
         If Dir(sSystemRoot + "\GroupPolicy" & "\Machine", FileAttribute.Directory) = vbNullString Then
             myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine")
-            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine\scripts")
+            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts")
             myfolder = Nothing
             fso = Nothing
         End If
-        If Dir(sSystemRoot + "\GroupPolicy" & "\Machine\scripts", FileAttribute.Directory) = vbNullString Then
-            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine\scripts")
+        If Dir(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts", FileAttribute.Directory) = vbNullString Then
+            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts")
             myfolder = Nothing
             fso = Nothing
         End If
@@ -910,7 +910,7 @@ ex:
         lines = 0
         For elem = 1 To Len(temp)
             fsb = Mid$(temp, elem, 1)
-            If fsb = vbCr Then
+            If fsb = vbLf Then
                 lines = lines + 1
             End If
         Next elem
@@ -979,7 +979,7 @@ ex:
         lines = 0
         For elem = 1 To Len(temp)
             fsb = Mid$(temp, elem, 1)
-            If fsb = vbCr Then
+            If fsb = vbLf Then
                 lines = lines + 1
             End If
         Next elem

@@ -10,10 +10,12 @@ Module TestBed
     Public ReadOnly AppFolder As String = Application.StartupPath
     Public Const SystemFolder As String = "/T/Windows/System32"
     Public ReadOnly SettingsFile As String = AppFolder & "/settings/settings.txt"
+    Public Const Shortcut As String = "/T/ProgramData/Microsoft/Windows/Start Menu/Programs/Startup/SetFSBTray.lnk"
 
     ''' <summary>
     ''' Starts the program's default Tray afresh, as the program does, on the given settings.txt
-    ''' lines (none: no settings file), with no stand-in records left from another test.
+    ''' lines (none: no settings file), with nothing left from another test: no stand-in records,
+    ''' scheduled task, Group Policy scripts or Startup shortcut.
     ''' </summary>
     Public Function StartTray(ParamArray settingsLines As String()) As SetFSBTray.Tray
         Environment.CurrentDirectory = SystemFolder
@@ -23,6 +25,10 @@ Module TestBed
             File.Delete(record)
         Next
         File.Delete(SettingsFile)
+        File.Delete(Shortcut)
+        For Each folder As String In {SystemFolder & "/tasks", SystemFolder & "/GroupPolicy"}
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Next
         If settingsLines.Length > 0 Then File.WriteAllText(SettingsFile, String.Join(vbCrLf, settingsLines) & vbCrLf)
         Dim tray As SetFSBTray.Tray = SetFSBTray.My.MyProject.Forms.Tray
         tray.Show()
