@@ -14,17 +14,17 @@ Module WindowsTools
         Select Case name
             Case "setfsb.exe"
                 ' The clock tool sets the FSB given by -s<FSB> on the clock generator -cg[<name>].
-                Dim fsb As Match = Nothing, clockgen As Match = Nothing
+                Dim fsb As Match = Match.Empty, clockgen As Match = Match.Empty
                 For Each arg As String In args
-                    If Regex.IsMatch(arg, "^-s\d+$") Then fsb = Regex.Match(arg, "\d+")
-                    If Regex.IsMatch(arg, "^-cg\[.+\]$") Then clockgen = Regex.Match(arg, "\[(.+)\]")
+                    If Not fsb.Success Then fsb = Regex.Match(arg, "^-s(\d+)$")
+                    If Not clockgen.Success Then clockgen = Regex.Match(arg, "^-cg\[(.+)\]$")
                 Next
-                If fsb Is Nothing OrElse clockgen Is Nothing Then
+                If Not fsb.Success OrElse Not clockgen.Success Then
                     Console.Error.WriteLine("setfsb: needs -s<FSB> and -cg[<clock generator>], got: " & record)
                     record = "refused: " & record
                     result = 1
                 Else
-                    record = "FSB " & fsb.Value & " clock generator " & clockgen.Groups(1).Value
+                    record = "FSB " & fsb.Groups(1).Value & " clock generator " & clockgen.Groups(1).Value
                 End If
             Case "schtasks.exe"
                 ' /Create /xml <file> /TN <name> keeps the task file as tasks\<name> in the system

@@ -151,7 +151,6 @@ Public Class TrayTests
         If Environment.GetEnvironmentVariable("SETFSB_EXIT_CHILD") = "1" Then
             Dim tray = StartTray()
             AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() File.WriteAllText(marker, "icon visible: " & tray.SetFSBTray.Visible)
-            File.WriteAllText(marker, "icon visible: " & tray.SetFSBTray.Visible)
             tray.ExitToolStripMenuItem.PerformClick()
             File.WriteAllText(marker, "still running")
             Return
