@@ -6,7 +6,7 @@ Public Class Tray
     Dim cpu As String
     Dim cpumult As String
     Dim clockgen As String
-    Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
+    Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     Dim sSystemRoot As String
     Dim Ret As Long
     Dim MainDrive As String
@@ -126,8 +126,9 @@ HIGH:
 
     Private Sub HibernateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HibernateToolStripMenuItem.Click
         setfsb = sSystemRoot & "\rundll32.exe powrprof.dll,SetSuspendState"
-        ' Hibernation is switched on so the suspend call hibernates instead of sleeping.
-        Shell("powercfg -h on", AppWinStyle.MinimizedFocus, False)
+        ' Hibernation is switched on, and the switch awaited, so the suspend call hibernates
+        ' instead of sleeping.
+        Shell("powercfg -h on", AppWinStyle.MinimizedFocus, True)
         Shell(setfsb, AppWinStyle.MinimizedFocus, False)
     End Sub
 
@@ -459,9 +460,9 @@ LanPartyL:
     Private Sub SleepToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SleepToolStripMenuItem.Click
         setfsb = sSystemRoot & "\rundll32.exe powrprof.dll,SetSuspendState"
         ' Hibernation is switched off first so the suspend call enters sleep rather than
-        ' hibernate, then switched back on.
-        Shell("powercfg -h off", AppWinStyle.MinimizedFocus, False)
-        Shell(setfsb, AppWinStyle.MinimizedFocus, False)
+        ' hibernate, then switched back on; each waits for the one before it.
+        Shell("powercfg -h off", AppWinStyle.MinimizedFocus, True)
+        Shell(setfsb, AppWinStyle.MinimizedFocus, True)
         Shell("powercfg -h on", AppWinStyle.MinimizedFocus, False)
     End Sub
 End Class

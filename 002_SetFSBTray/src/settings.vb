@@ -15,7 +15,7 @@ Public Class settings
     Dim oWrite As StreamWriter, oRead As StreamReader
     Dim oset, fsb, stock, chkvalue As String, testfsb As Integer, createbat, EDOC, ClockGen, cpumult, sSystemRoot As String, ret As Long, MainDrive As String
     Dim lowlanchk As Integer, stockfsb, checks As String, sep1, sep2 As Integer
-    Private Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
+    Private Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     ''' <summary>
     ''' Creates or deletes the all-users Startup shortcut to match chkTraystart. MainDrive must
     ''' already be set by settings_Load. An existing shortcut is kept as is.
@@ -420,6 +420,11 @@ Public Class settings
             End If
         End If
 ex:
+        ' A failed save is reported, and a file that it left open is closed.
+        If Err.Number <> 0 Then
+            If oWrite IsNot Nothing Then oWrite.Close()
+            MsgBox("Save error.  " + Err.Description)
+        End If
     End Sub
     ''' <summary>
     ''' Toggles overclocking by flipping column 19 of the preset line between E and D and rewriting
@@ -435,6 +440,7 @@ ex:
             cpumult = oRead.ReadLine()
             ClockGen = oRead.ReadLine()
             lowlanchk = oRead.ReadLine()
+            checks = oRead.ReadLine()
             oRead.Close()
             ' Val of the first three columns is 0 for an empty file or a line not starting with a
             ' number, which is treated as a corrupt file.
@@ -446,14 +452,14 @@ ex:
                 ' first-run prompt as a missing one.
                 GoTo ex
             End If
-            ' Only the first four lines are rewritten, so the tray flags line is dropped and the
-            ' next load shows every tray item.
+            ' All five lines are rewritten, so the tray flags line is kept.
             oWrite = File.CreateText(Application.StartupPath + "\settings\settings.txt")
             If Mid(fsb, 19, 1) = "E" Then
                 oWrite.WriteLine(Mid(fsb, 1, 18) + "D")
                 oWrite.WriteLine(cpumult)
                 oWrite.WriteLine(ClockGen)
                 oWrite.WriteLine(lowlanchk)
+                oWrite.WriteLine(checks)
                 TabS.Enabled = False
                 Tray.HighToolStripMenuItem.Enabled = False
                 Tray.HighToolStripMenuItem.Visible = False
@@ -477,6 +483,7 @@ ex:
                 oWrite.WriteLine(cpumult)
                 oWrite.WriteLine(ClockGen)
                 oWrite.WriteLine(lowlanchk)
+                oWrite.WriteLine(checks)
                 CBclockgen.Text = ClockGen
                 NumUDfsb.Value = Mid(fsb, 13, 3)
                 NumUDmult.Value = Val(cpumult)
@@ -485,19 +492,19 @@ ex:
                 Else
                     chkreset.Checked = False
                 End If
-                ' Here the range is stock to stock + 100, e.g. stock 200 gives 200..300; assigning
-                ' a saved preset outside that range throws.
-                sbhigh.Minimum = Mid(fsb, 13, 3)
+                ' As in settings_Load the range is stock - 30 to stock + 100, e.g. stock 200 gives
+                ' 170..300; assigning a saved preset outside that range throws.
+                sbhigh.Minimum = Mid(fsb, 13, 3) - 30
                 sbhigh.Maximum = Mid(fsb, 13, 3) + 100
                 High.Text = Mid(fsb, 1, 3)
                 sbhigh.Value = CInt(Mid(fsb, 1, 3))
                 cpuhigh.Text = sbhigh.Value * Val(NumUDmult.Value)
-                sbmedium.Minimum = Mid(fsb, 13, 3)
+                sbmedium.Minimum = Mid(fsb, 13, 3) - 30
                 sbmedium.Maximum = Mid(fsb, 13, 3) + 100
                 Medium.Text = Mid(fsb, 5, 3)
                 sbmedium.Value = CInt(Mid(fsb, 5, 3))
                 cpumed.Text = sbmedium.Value * Val(NumUDmult.Value)
-                sblow.Minimum = Mid(fsb, 13, 3)
+                sblow.Minimum = Mid(fsb, 13, 3) - 30
                 sblow.Maximum = Mid(fsb, 13, 3) + 100
                 Low.Text = Mid(fsb, 9, 3)
                 sblow.Value = CInt(Mid(fsb, 9, 3))
@@ -1010,19 +1017,13 @@ ex:
             ShutdownWrite.WriteLine(oRead.ReadLine)
             For j = 1 To lines
                 curline = oRead.ReadLine()
-                ' Lines with the removed index are dropped and other single-digit indices above 0
-                ' are lowered by one, e.g. removing 0 from entries 0, 1, 2 leaves 0, 1.
-                If (Mid(curline, 1, itemcount)) = prefix Then
-                Else
-                    If IsNumeric(Mid(curline, 1, 1)) Then
-                        If Val(Mid(curline, 1, 1)) = 0 Then
-                            ShutdownWrite.WriteLine(curline)
-                        Else
-                            ShutdownWrite.WriteLine(Val(Val(Mid(curline, 1)) - 1) & Mid(curline, 2))
-                        End If
-                    End If
-                    If IsNumeric(Mid(curline, 1, 2)) Then
-                        ShutdownWrite.WriteLine(Val(Val(Mid(curline, 2)) - 1) & Mid(curline, 3))
+                ' Lines with the removed index are dropped, lower indices are kept and higher ones
+                ' are lowered by one, e.g. removing 1 from entries 0, 1, 2 leaves 0, 1.
+                If IsNumeric(Mid(curline, 1, 1)) Then
+                    If Val(curline) < Val(prefix) Then
+                        ShutdownWrite.WriteLine(curline)
+                    ElseIf Val(curline) > Val(prefix) Then
+                        ShutdownWrite.WriteLine(Val(curline) - 1 & Mid(curline, Len(CStr(Val(curline))) + 1))
                     End If
                 End If
                 If oRead.EndOfStream = True Then j = lines
@@ -1141,12 +1142,12 @@ ex:
             If ClockGen = "" Then
                 btngenxml.Text = "Add Task"
             Else
-                ' The prompt repeats until the answer is non-empty; an empty reply, including
-                ' Cancel, asks again.
+                ' An empty reply, including Cancel, adds no task.
                 Do
                     fsb = InputBox("What FSB would you like used on start up?", "", Trim(Str(sbhigh.Value)))
                     If fsb = "" Then
                         btngenxml.Text = "Add Task"
+                        Exit Sub
                     Else
                         Exit Do
                     End If

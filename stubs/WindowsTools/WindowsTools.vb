@@ -40,7 +40,8 @@ Module WindowsTools
                     result = 1
                 End If
         End Select
-        ' The program starts some of these at once, so a lock file keeps their lines whole.
+        ' Calls may overlap, as when a user clicks again before one ends, so a lock file keeps
+        ' their lines whole.
         Dim log As String = Path.Combine(folder, name & ".log")
         Do
             Try

@@ -165,10 +165,11 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub DisableThenEnableOverclockingFlipsColumn19()
-        Dim window = OpenSettings("240,230,220,200,1,E", " 12", ClockGen, "0", "EEEEEEEEEE")
+        ' Low lies below the stock FSB, which the settings window allows down to stock - 30.
+        Dim window = OpenSettings("240,230,190,200,1,E", " 12", ClockGen, "0", "EDEEEEEEEE")
         Dim tray = SetFSBTray.My.MyProject.Forms.Tray
         window.OverclockToolStripMenuItem.PerformClick()
-        Assert.Equal({"240,230,220,200,1,D", " 12", ClockGen, "0"}, Saved())
+        Assert.Equal({"240,230,190,200,1,D", " 12", ClockGen, "0", "EDEEEEEEEE"}, Saved())
         Assert.False(tray.HighToolStripMenuItem.Available OrElse tray.LowLanToolStripMenuItem.Available)
         Assert.False(window.Visible)
 
@@ -176,9 +177,9 @@ Public Class SettingsTests
         window = SetFSBTray.My.MyProject.Forms.settings
         Assert.False(window.TabS.Enabled)
         window.OverclockToolStripMenuItem.PerformClick()
-        Assert.Equal("240,230,220,200,1,E", Saved()(0))
+        Assert.Equal({"240,230,190,200,1,E", " 12", ClockGen, "0", "EDEEEEEEEE"}, Saved())
         Assert.True(window.TabS.Enabled AndAlso window.SaveToolStripMenuItem.Enabled)
-        Assert.Equal({"240", "2880", ClockGen}, {window.High.Text, window.cpuhigh.Text, window.CBclockgen.Text})
+        Assert.Equal({"240", "2880", ClockGen, "190"}, {window.High.Text, window.cpuhigh.Text, window.CBclockgen.Text, window.Low.Text})
         Assert.True(tray.HighToolStripMenuItem.Available AndAlso tray.LowLanToolStripMenuItem.Available)
     End Sub
 
@@ -217,13 +218,18 @@ Public Class SettingsTests
         Assert.Equal({"gpedit.msc"}, Recorded(AppFolder, "gpedit.msc"))
         Assert.Equal("Delete GP entry", window.btnGenGPO.Text)
 
-        ' The entry is removed from the middle: the one after it moves down.
-        File.WriteAllLines(ScriptsIni, {ini(0), ini(1), ini(2), ini(5).Replace("2CmdLine", "1CmdLine"), "1Parameters=", ini(3).Replace("1CmdLine", "2CmdLine"), "2Parameters=", ini(7), ini(8), ini(9)}.Select(Function(l) l & vbCr))
+        ' The entry is removed from among entries 0 to 10: those below it stay, those above it,
+        ' two-digit ones too, move down.
+        Dim entries As Func(Of IEnumerable(Of Integer), String()) = Function(names) names.SelectMany(Function(name, index) {index & "CmdLine=C:\" & name & ".bat", index & "Parameters="}).ToArray()
+        Dim others As IEnumerable(Of Integer) = Enumerable.Range(0, 11).Where(Function(i) i <> 2)
+        Dim lines As String() = entries(Enumerable.Range(0, 11))
+        lines(4) = ini(5)
+        File.WriteAllLines(ScriptsIni, {"[Shutdown]"}.Concat(lines).Concat({ini(7), ini(8), ini(9)}).Select(Function(l) l & vbCr))
         Using New Dialogs("Yes")
             Press(window.btnGenGPO)
         End Using
-        Assert.Equal({"[Shutdown]", "0CmdLine=C:\first.bat", "0Parameters=", "1CmdLine=C:\second.bat", "1Parameters=", "[Startup]", "0CmdLine=C:\start.bat", "0Parameters="},
-                     File.ReadAllLines(ScriptsIni).Where(Function(l) l <> "").ToArray())
+        Assert.Equal({"[Shutdown]"}.Concat(entries(others)).Concat({"[Startup]", "0CmdLine=C:\start.bat", "0Parameters="}),
+                     File.ReadAllLines(ScriptsIni).Where(Function(l) l <> ""))
         Assert.Equal("Generate GP entry", window.btnGenGPO.Text)
     End Sub
 

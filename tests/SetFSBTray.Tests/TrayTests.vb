@@ -131,9 +131,11 @@ Public Class TrayTests
         StartTray().HibernateToolStripMenuItem.PerformClick()
         Assert.Equal({"powercfg -h on"}, Recorded(SystemFolder, "powercfg"))
         Assert.Equal({"rundll32.exe powrprof.dll,SetSuspendState"}, Recorded(SystemFolder, "rundll32.exe"))
+        ' Sleep has switched hibernation off and suspended before it returns to switch it back on.
         StartTray().SleepToolStripMenuItem.PerformClick()
-        Assert.Equal({"powercfg -h off", "powercfg -h on"}, Recorded(SystemFolder, "powercfg", 2).OrderBy(Function(l) l))
-        Assert.Equal({"rundll32.exe powrprof.dll,SetSuspendState"}, Recorded(SystemFolder, "rundll32.exe"))
+        Assert.Equal("powercfg -h off", File.ReadAllLines(SystemFolder & "/powercfg.log")(0))
+        Assert.Equal({"rundll32.exe powrprof.dll,SetSuspendState"}, File.ReadAllLines(SystemFolder & "/rundll32.exe.log"))
+        Assert.Equal({"powercfg -h off", "powercfg -h on"}, Recorded(SystemFolder, "powercfg", 2))
     End Sub
 
     <Fact>
