@@ -836,7 +836,6 @@ ex:
         Dim lines, elem As Integer
         Dim scriptissection, notbeconfused, notbeconfused2, instartup As Boolean
         Dim startup As String
-        Dim itemcount As Integer
         Dim slash, prefix As String
 
         'Setup Machine and Scripts folders if they dont exist
@@ -1000,12 +999,10 @@ ex:
                 curline = oRead.ReadLine
                 If InStr(curline, Application.StartupPath + "\settings\nottobeconfused.bat") Then
                     If IsNumeric(Mid(curline, 1, 1)) Then
-                        itemcount = 1
                         prefix = Mid(curline, 1, 1)
                     End If
                     If IsNumeric(Mid(curline, 1, 2)) Then
                         prefix = Mid(curline, 1, 2)
-                        itemcount = 2
                     End If
                     j = lines
                 End If
