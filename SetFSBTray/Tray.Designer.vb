@@ -41,7 +41,7 @@ Partial Class Tray
         Me.LowLanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LowLanToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.StockToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Stocktoolstripmenuitem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StockToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -166,18 +166,18 @@ Partial Class Tray
         '
         'StockToolStripMenuItem
         '
-        Me.StockToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Stocktoolstripmenuitem1})
+        Me.StockToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StockToolStripMenuItem1})
         Me.StockToolStripMenuItem.Image = CType(resources.GetObject("StockToolStripMenuItem.Image"), System.Drawing.Image)
         Me.StockToolStripMenuItem.Name = "StockToolStripMenuItem"
         Me.StockToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.StockToolStripMenuItem.Text = "Stock"
         '
-        'Stocktoolstripmenuitem1
+        'StockToolStripMenuItem1
         '
-        Me.Stocktoolstripmenuitem1.Enabled = False
-        Me.Stocktoolstripmenuitem1.Name = "Stocktoolstripmenuitem1"
-        Me.Stocktoolstripmenuitem1.Size = New System.Drawing.Size(69, 22)
-        Me.Stocktoolstripmenuitem1.Text = "Stock"
+        Me.StockToolStripMenuItem1.Enabled = False
+        Me.StockToolStripMenuItem1.Name = "StockToolStripMenuItem1"
+        Me.StockToolStripMenuItem1.Size = New System.Drawing.Size(69, 22)
+        Me.StockToolStripMenuItem1.Text = "Stock"
         '
         'ToolStripSeparator2
         '
@@ -226,7 +226,7 @@ Partial Class Tray
     Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HighToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LowToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Stocktoolstripmenuitem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StockToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MediumToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LogoffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LowLanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -1,7 +1,6 @@
 Public Class Tray
     Dim setfsb As String
     Dim oRead As System.IO.StreamReader
-    Dim owrite As System.IO.StreamWriter
     Dim fsb As String
     Dim cpu As String
     Dim cpumult As String
@@ -9,8 +8,6 @@ Public Class Tray
     Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     Dim sSystemRoot As String
     Dim Ret As Long
-    Dim MainDrive As String
-    Dim stempstring As String
     Dim lowlancheck As Integer
     Dim checks As String
     Dim sep1 As Integer
@@ -52,7 +49,7 @@ STOCK:
 LOW:
     End Sub
 
-    Private Sub MedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MediumToolStripMenuItem.Click
+    Private Sub MediumToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MediumToolStripMenuItem.Click
         ' Any failure jumps to the end and leaves the speed unchanged without a message.
         On Error GoTo MED
         ContextMenuStrip1.Close()
@@ -103,7 +100,7 @@ HIGH:
     End Sub
 
 
-    Private Sub ShutDownToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutdownToolStripMenuItem.Click
+    Private Sub ShutdownToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutdownToolStripMenuItem.Click
         ' Without a settings file, shutdown proceeds without restoring stock speed.
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\settings\settings.txt") Then
             oRead = System.IO.File.OpenText(Application.StartupPath & "\settings\settings.txt") 'read ini file
@@ -125,11 +122,10 @@ HIGH:
     End Sub
 
     Private Sub HibernateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HibernateToolStripMenuItem.Click
-        setfsb = sSystemRoot & "\rundll32.exe powrprof.dll,SetSuspendState"
         ' Hibernation is switched on, and the switch awaited, so the suspend call hibernates
         ' instead of sleeping.
         Shell("powercfg -h on", AppWinStyle.MinimizedFocus, True)
-        Shell(setfsb, AppWinStyle.MinimizedFocus, False)
+        Shell(sSystemRoot & "\rundll32.exe powrprof.dll,SetSuspendState", AppWinStyle.MinimizedFocus, False)
     End Sub
 
 
@@ -208,16 +204,16 @@ HIGH:
                 ' Example: speed "200" with multiplier "9" gives CPU 1800, shown as "FSB:200
                 ' CPU:1800".
                 cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-                HighToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+                HighToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
                 fsb = Val(Mid(setfsb, 5, 3))   'gets fsb
                 cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-                MediumToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+                MediumToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
                 fsb = Val(Mid(setfsb, 9, 3))   'gets fsb
                 cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-                LowToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+                LowToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
                 fsb = Val(Mid(setfsb, 13, 3))   'gets fsb
                 cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-                Stocktoolstripmenuitem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+                StockToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
             End If
         Else
             HighToolStripMenuItem.Enabled = False
@@ -239,15 +235,13 @@ HIGH:
         Shell("logoff", AppWinStyle.MinimizedFocus, False)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Tray_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Restores the clock tool from its backup copy when the executable is missing.
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\setfsb.exe") = False Then
             My.Computer.FileSystem.CopyFile(Application.StartupPath & "\setfsb.bup", Application.StartupPath & "\setfsb.exe")
         End If
         sSystemRoot = Space(255)
         Ret = GetSystemDirectory(sSystemRoot, 255)
-        ' First two characters of the system directory, the drive letter and colon.
-        MainDrive = Mid(sSystemRoot, 1, 2)
         ' The API fills the start of the 255-space buffer and ends the path with a null character.
         ' This strips the padding, then the next line drops that null.
         sSystemRoot = Replace(sSystemRoot, " ", "")
@@ -385,16 +379,16 @@ HIGH:
             fsb = Val(Mid(setfsb, 1, 3))   'gets fsb
             ' Example: speed "166" with multiplier "10" gives CPU 1660.
             cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-            HighToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+            HighToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
             fsb = Val(Mid(setfsb, 5, 3))   'gets fsb
             cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-            MediumToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+            MediumToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
             fsb = Val(Mid(setfsb, 9, 3))   'gets fsb
             cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-            LowToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+            LowToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
             fsb = Val(Mid(setfsb, 13, 3))   'gets fsb
             cpu = CDbl(fsb) * Val(cpumult) 'calcs cpu speed
-            Stocktoolstripmenuitem1.Text = "FSB:" & fsb & " CPU:" & cpu & ""
+            StockToolStripMenuItem1.Text = "FSB:" & fsb & " CPU:" & cpu
         Else
             HighToolStripMenuItem.Enabled = False
             HighToolStripMenuItem.Visible = False
@@ -441,7 +435,7 @@ HIGH:
         settings.TopMost = False
     End Sub
 
-    Private Sub LowLanToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LowLanToolStripMenuItem.Click
+    Private Sub LowLanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LowLanToolStripMenuItem.Click
         'low lanparty
         On Error GoTo LanPartyL
         ContextMenuStrip1.Close()
@@ -458,11 +452,10 @@ LanPartyL:
     End Sub
 
     Private Sub SleepToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SleepToolStripMenuItem.Click
-        setfsb = sSystemRoot & "\rundll32.exe powrprof.dll,SetSuspendState"
         ' Hibernation is switched off first so the suspend call enters sleep rather than
         ' hibernate, then switched back on; each waits for the one before it.
         Shell("powercfg -h off", AppWinStyle.MinimizedFocus, True)
-        Shell(setfsb, AppWinStyle.MinimizedFocus, True)
+        Shell(sSystemRoot & "\rundll32.exe powrprof.dll,SetSuspendState", AppWinStyle.MinimizedFocus, True)
         Shell("powercfg -h on", AppWinStyle.MinimizedFocus, False)
     End Sub
 End Class

@@ -16,7 +16,7 @@ Public Class TrayTests
         Assert.Equal("FSB:240 CPU:2880", tray.HighToolStripMenuItem1.Text)
         Assert.Equal("FSB:230 CPU:2760", tray.MediumToolStripMenuItem1.Text)
         Assert.Equal("FSB:220 CPU:2640", tray.LowToolStripMenuItem1.Text)
-        Assert.Equal("FSB:200 CPU:2400", tray.Stocktoolstripmenuitem1.Text)
+        Assert.Equal("FSB:200 CPU:2400", tray.StockToolStripMenuItem1.Text)
         Assert.True(tray.HighToolStripMenuItem.Available)
         Assert.False(tray.LowLanToolStripMenuItem.Available)
     End Sub
@@ -77,7 +77,7 @@ Public Class TrayTests
         tray.ContextMenuStrip1.Show(0, 0)
         tray.ContextMenuStrip1.Close()
         Assert.Equal("FSB:250 CPU:2500", tray.HighToolStripMenuItem1.Text)
-        Assert.Equal("FSB:210 CPU:2100", tray.Stocktoolstripmenuitem1.Text)
+        Assert.Equal("FSB:210 CPU:2100", tray.StockToolStripMenuItem1.Text)
         Assert.True(tray.LowLanToolStripMenuItem.Available)
     End Sub
 
