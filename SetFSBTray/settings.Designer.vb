@@ -93,7 +93,7 @@ Partial Class settings
         Me.RichTextBox2 = New System.Windows.Forms.RichTextBox()
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
         Me.btnOpenGPO = New System.Windows.Forms.Button()
-        Me.brnopentask = New System.Windows.Forms.Button()
+        Me.btnopentask = New System.Windows.Forms.Button()
         Me.btnGenGPO = New System.Windows.Forms.Button()
         Me.btngenxml = New System.Windows.Forms.Button()
         Me.pnltrayset.SuspendLayout()
@@ -778,7 +778,7 @@ Partial Class settings
         Me.TabPage2.Controls.Add(Me.RichTextBox2)
         Me.TabPage2.Controls.Add(Me.RichTextBox1)
         Me.TabPage2.Controls.Add(Me.btnOpenGPO)
-        Me.TabPage2.Controls.Add(Me.brnopentask)
+        Me.TabPage2.Controls.Add(Me.btnopentask)
         Me.TabPage2.Controls.Add(Me.btnGenGPO)
         Me.TabPage2.Controls.Add(Me.btngenxml)
         Me.TabPage2.Location = New System.Drawing.Point(4, 18)
@@ -852,15 +852,15 @@ Partial Class settings
         Me.btnOpenGPO.Text = "Open Group Policy Editor"
         Me.btnOpenGPO.UseVisualStyleBackColor = True
         '
-        'brnopentask
+        'btnopentask
         '
-        Me.brnopentask.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.brnopentask.Location = New System.Drawing.Point(152, 109)
-        Me.brnopentask.Name = "brnopentask"
-        Me.brnopentask.Size = New System.Drawing.Size(136, 25)
-        Me.brnopentask.TabIndex = 2
-        Me.brnopentask.Text = "Open Task Scheduler"
-        Me.brnopentask.UseVisualStyleBackColor = True
+        Me.btnopentask.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnopentask.Location = New System.Drawing.Point(152, 109)
+        Me.btnopentask.Name = "btnopentask"
+        Me.btnopentask.Size = New System.Drawing.Size(136, 25)
+        Me.btnopentask.TabIndex = 2
+        Me.btnopentask.Text = "Open Task Scheduler"
+        Me.btnopentask.UseVisualStyleBackColor = True
         '
         'btnGenGPO
         '
@@ -970,7 +970,7 @@ Partial Class settings
     Friend WithEvents RichTextBox2 As System.Windows.Forms.RichTextBox
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
     Friend WithEvents btnOpenGPO As System.Windows.Forms.Button
-    Friend WithEvents brnopentask As System.Windows.Forms.Button
+    Friend WithEvents btnopentask As System.Windows.Forms.Button
     Friend WithEvents btnGenGPO As System.Windows.Forms.Button
     Friend WithEvents btngenxml As System.Windows.Forms.Button
     Friend WithEvents NumUDfsb As System.Windows.Forms.NumericUpDown

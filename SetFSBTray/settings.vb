@@ -757,7 +757,7 @@ ex:
         cpulow.Text = (sblow.Value * NumUDmult.Value)
     End Sub
 
-    Private Sub OverclockToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OverclockToolStripMenuItem.Click
+    Private Sub OverclockToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OverclockToolStripMenuItem.Click
         EDOCsub()
     End Sub
 
@@ -806,7 +806,7 @@ ex:
         cpulow.Text = (sblow.Value * NumUDmult.Value)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveEx.Click
+    Private Sub SaveEx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveEx.Click
         Saveonly()
         Me.Close()
     End Sub
@@ -832,9 +832,9 @@ ex:
         Dim fso As New IWshRuntimeLibrary.FileSystemObjectClass()
         Dim myfolder As IWshRuntimeLibrary.Folder
         Dim path, temp, curline As String
-        Dim prevent As String
+        Dim nextindex As String
         Dim lines, elem As Integer
-        Dim scriptissection, notbeconfused, notbeconfused2, instartup As Boolean
+        Dim scriptissection, inshutdown, entryexists, instartup As Boolean
         Dim startup As String
         Dim slash, prefix As String
 
@@ -864,18 +864,18 @@ ex:
 
         temp = oRead.ReadToEnd()
         oRead.Close()
-        notbeconfused2 = False
+        entryexists = False
         Dim answer As Integer
         If InStr(temp, Application.StartupPath + "\settings\nottobeconfused.bat") > 0 Then
             ' False + 4 evaluates to 4, the Yes/No button set.
             answer = MsgBox("Are you sure?", False + 4 + 0 + 0 + 0 + 0)
-            notbeconfused2 = True
+            entryexists = True
         End If
         ' answer stays 0 when no entry exists, so this only stops a removal.
         If answer = vbNo Then
             Exit Sub
         End If
-        If notbeconfused2 = False Then
+        If entryexists = False Then
             oRead = File.OpenText(Application.StartupPath + "\settings\settings.txt")
             stockfsb = oRead.ReadLine()
             stockfsb = Mid(stockfsb, 13, 3)
@@ -922,35 +922,35 @@ ex:
         Next elem
         lines = lines + 1
         scriptissection = False
-        Dim iniWrite As New StreamWriter(Application.StartupPath + "\settings\shutdown.txt")
+        Dim ShutdownWrite As New StreamWriter(Application.StartupPath + "\settings\shutdown.txt")
         oRead = File.OpenText(Application.StartupPath + "\settings\temp.txt")
-        notbeconfused = False
+        inshutdown = False
         For elem = 1 To lines
             curline = oRead.ReadLine()
             'Need to find [Shutdown] and put all lines in section to textfile and write empty lines
             If curline = "[Shutdown]" Then
-                notbeconfused = True
+                inshutdown = True
                 scriptissection = True
 
             End If
             If curline = "[Startup]" Then
-                notbeconfused = False
+                inshutdown = False
             End If
 
-            If notbeconfused = True Then
+            If inshutdown = True Then
                 If curline = "" Then
                 Else
-                    iniWrite.WriteLine(curline)
+                    ShutdownWrite.WriteLine(curline)
                 End If
 
             End If
         Next elem
 
         oRead.Close()
-        iniWrite.Close()
+        ShutdownWrite.Close()
 
         oRead = File.OpenText(Application.StartupPath + "\settings\temp.txt")
-        Dim ShutdownWrite As New StreamWriter(Application.StartupPath + "\settings\startup.txt")
+        Dim StartupWrite As New StreamWriter(Application.StartupPath + "\settings\startup.txt")
         instartup = False
         For elem = 1 To lines
             curline = oRead.ReadLine()
@@ -965,13 +965,13 @@ ex:
                 Else
                     If curline = "" Then
                     Else
-                        ShutdownWrite.WriteLine(curline)
+                        StartupWrite.WriteLine(curline)
                     End If
                 End If
 
             End If
         Next elem
-        ShutdownWrite.Close()
+        StartupWrite.Close()
         oRead.Close()
         'ReadStartup
         oRead = File.OpenText(Application.StartupPath + "\settings\startup.txt")
@@ -990,7 +990,7 @@ ex:
             End If
         Next elem
         Dim num, num2, j, highest As Integer
-        If notbeconfused2 = True Then
+        If entryexists = True Then
             'clean out entries
             oRead = File.OpenText(Application.StartupPath + "\settings\shutdown.txt")
             ' Finds the one- or two-digit index of the entry pointing at the batch file; setting j
@@ -1054,27 +1054,27 @@ ex:
         Next j
         oRead.Close()
         ' The new entry gets the next index, e.g. entries 0 and 1 give 2.
-        prevent = Val(highest + 1)
+        nextindex = Val(highest + 1)
         'Continues even if section is empty
         oRead = File.OpenText(Application.StartupPath + "\settings\shutdown.txt")
         temp = oRead.ReadToEnd
         oRead.Close()
-        If notbeconfused2 = True Then
+        If entryexists = True Then
 
         Else
             ' The new CmdLine and Parameters pair is appended to the section, with the [Startup]
             ' section after it.
             If scriptissection = True Then
-                temp = vbNewLine + temp + prevent + "CmdLine = " + Application.StartupPath + "\settings\nottobeconfused.bat" + vbNewLine + prevent + "Parameters=" + vbNewLine + startup
+                temp = vbNewLine + temp + nextindex + "CmdLine = " + Application.StartupPath + "\settings\nottobeconfused.bat" + vbNewLine + nextindex + "Parameters=" + vbNewLine + startup
             Else
                 ' Without a [Shutdown] section a new one is created with the entry at index 0.
                 temp = vbNewLine + "[Shutdown]" + vbNewLine + temp + "0" + "CmdLine = " + Application.StartupPath + "\settings\nottobeconfused.bat" + vbNewLine + "0" + "Parameters=" + vbNewLine + startup
-                prevent = 0
+                nextindex = 0
             End If
         End If
         ' After a removal that leaves no entries, only the [Startup] section is written and the
         ' [Shutdown] header is dropped.
-        If notbeconfused2 = True Then
+        If entryexists = True Then
             'section is empty but the part above about [shutdown] is still working
 
             If num = 0 Then
@@ -1100,7 +1100,7 @@ ex:
         path = Replace(path, "\", "\\")
         ' From here errors are skipped, so a missing registry key does not stop the button update.
         On Error Resume Next
-        If notbeconfused2 = True Then
+        If entryexists = True Then
             btnGenGPO.Text = "Generate GP entry"
             chkreset.Enabled = True
             ' The keys are named by the removed entry's index.
@@ -1219,7 +1219,7 @@ ex:
 
     End Sub
 
-    Private Sub brnopentask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brnopentask.Click
+    Private Sub btnopentask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnopentask.Click
         oset = sSystemRoot + "\taskschd.msc"
         System.Diagnostics.Process.Start(oset)
 
@@ -1263,7 +1263,7 @@ ex:
         pnltrayset.Enabled = True
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Opens the list in its associated program and waits for it to close before reloading.
         System.Diagnostics.Process.Start(Application.StartupPath + "\settings\clockgens.txt").WaitForExit()
         oRead = File.OpenText(Application.StartupPath + "\settings\clockgens.txt")

@@ -271,7 +271,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub TaskSchedulerAndGroupPolicyEditorOpen()
         Dim window = OpenSettings("240,230,220,200,1,E", " 12", ClockGen, "1", "EEEEEEEEEE")
-        Press(window.brnopentask)
+        Press(window.btnopentask)
         Press(window.btnOpenGPO)
         Assert.Equal({"taskschd.msc"}, Recorded(SystemFolder, "taskschd.msc"))
         Assert.Equal({"gpedit.msc"}, Recorded(AppFolder, "gpedit.msc"))
