@@ -13,7 +13,7 @@ Public Class settings
     ''' and btnGenGPO_Click, so it holds the preset line only right after a settings read.
     ''' </summary>
     Dim oWrite As StreamWriter, oRead As StreamReader
-    Dim oset, fsb, stock, chkvalue As String, testfsb As Integer, createbat, EDOC, ClockGen, cpumult, sSystemRoot As String, ret As Long, MainDrive As String
+    Dim oset, fsb, stock, chkvalue As String, EDOC, ClockGen, cpumult, sSystemRoot As String, ret As Long, MainDrive As String
     Dim lowlanchk As Integer, stockfsb, checks As String, sep1, sep2 As Integer
     Private Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     ''' <summary>
@@ -202,7 +202,6 @@ Public Class settings
             ' checkbox is disabled and cleared.
             If CBclockgen.Text = "ICS9LPR310BGLF" Then
 
-                'stockFSB
                 cbDlowlan.Enabled = True
                 If cbDlowlan.Checked = False Then
                     ' lowlanchk is inverted: 1 when the item is hidden, 0 when shown.
@@ -217,7 +216,6 @@ Public Class settings
                 End If
             Else
 
-                'stockFSB4
                 cbDlowlan.Enabled = False
                 cbDlowlan.Checked = False
                 Tray.LowLanToolStripMenuItem.Enabled = False
@@ -267,7 +265,6 @@ Public Class settings
             If CBclockgen.Text = "ICS9LPR310BGLF" Then
                 cbDlowlan.Enabled = True
             Else
-                'stockFSB
                 cbDlowlan.Enabled = False
                 cbDlowlan.Checked = False
                 Tray.LowLanToolStripMenuItem.Enabled = False
@@ -390,7 +387,6 @@ Public Class settings
             oWrite.Close()
 
             If CBclockgen.Text <> "ICS9LPR310BGLF" Then
-                'stockFSB
                 cbDlowlan.Enabled = False
                 cbDlowlan.Checked = False
                 Tray.LowLanToolStripMenuItem.Enabled = False
@@ -539,16 +535,14 @@ ex:
             oWrite.Close()
         Else
 ex:
-            ' False + 1 evaluates to 1, the OK/Cancel button set; the reply is kept in chkvalue
-            ' and compared with vbCancel.
-            chkvalue = (MsgBox("Settings not found or an error occured. Settings will now be shown.  Set your stock FSB and clock generator and click save.  Once save you can change the other settings.", False + 1 + 0 + 0 + 0 + 0))
+            ' The reply is kept in chkvalue and compared with vbCancel.
+            chkvalue = MsgBox("Settings not found or an error occured. Settings will now be shown.  Set your stock FSB and clock generator and click save.  Once save you can change the other settings.", MsgBoxStyle.OkCancel)
             pnltrayset.Enabled = False
             ' the if statement must come before next line or else the rest of sub will disable
             If chkvalue = vbCancel Then
                 Exit Sub
             End If
             pnltrayset.Enabled = True
-            NumUDmult.Value = "12"
             CBclockgen.Text = "Set me"
             NumUDmult.Value = 12
             chkreset.Checked = False
@@ -662,7 +656,6 @@ ex:
                     cbDlowlan.Checked = False
                 End If
             Else
-                'stockFSB
                 cbDlowlan.Enabled = False
                 cbDlowlan.Checked = False
             End If
@@ -762,8 +755,8 @@ ex:
     End Sub
 
     Private Sub DeleteSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSettingsToolStripMenuItem.Click
-        ' False + 1 is the OK/Cancel set; only OK deletes.
-        chkvalue = (MsgBox("Are you really sure you want to do that?", False + 1 + 0 + 0 + 0 + 0))
+        ' Only OK deletes.
+        chkvalue = MsgBox("Are you really sure you want to do that?", MsgBoxStyle.OkCancel)
         If chkvalue = vbOK Then
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\settings\settings.txt")
             ' The preset items are hidden since no presets remain.
@@ -839,36 +832,35 @@ ex:
         Dim slash, prefix As String
 
         'Setup Machine and Scripts folders if they dont exist
-        If Dir(sSystemRoot + "\GroupPolicy" & "\Machine", FileAttribute.Directory) = vbNullString Then
-            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine")
-            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts")
+        If Dir(sSystemRoot + "\GroupPolicy\Machine", FileAttribute.Directory) = vbNullString Then
+            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy\Machine")
+            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy\Machine\Scripts")
             myfolder = Nothing
             fso = Nothing
         End If
-        If Dir(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts", FileAttribute.Directory) = vbNullString Then
-            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts")
+        If Dir(sSystemRoot + "\GroupPolicy\Machine\Scripts", FileAttribute.Directory) = vbNullString Then
+            myfolder = fso.CreateFolder(sSystemRoot + "\GroupPolicy\Machine\Scripts")
             myfolder = Nothing
             fso = Nothing
         End If
 
         'Create scripts.ini if it doesnt already exist
-        If My.Computer.FileSystem.FileExists(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts\scripts.ini") = False Then
-            oWrite = File.CreateText(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts\scripts.ini")
+        If My.Computer.FileSystem.FileExists(sSystemRoot + "\GroupPolicy\Machine\Scripts\scripts.ini") = False Then
+            oWrite = File.CreateText(sSystemRoot + "\GroupPolicy\Machine\Scripts\scripts.ini")
             oWrite.Close()
             ' A new scripts.ini is hidden; it is made Normal again before each rewrite.
-            SetAttr(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts\scripts.ini", FileAttribute.Hidden)
+            SetAttr(sSystemRoot + "\GroupPolicy\Machine\Scripts\scripts.ini", FileAttribute.Hidden)
         End If
 
         'Begin converting
-        oRead = File.OpenText(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts\scripts.ini")
+        oRead = File.OpenText(sSystemRoot + "\GroupPolicy\Machine\Scripts\scripts.ini")
 
         temp = oRead.ReadToEnd()
         oRead.Close()
         entryexists = False
         Dim answer As Integer
         If InStr(temp, Application.StartupPath + "\settings\nottobeconfused.bat") > 0 Then
-            ' False + 4 evaluates to 4, the Yes/No button set.
-            answer = MsgBox("Are you sure?", False + 4 + 0 + 0 + 0 + 0)
+            answer = MsgBox("Are you sure?", MsgBoxStyle.YesNo)
             entryexists = True
         End If
         ' answer stays 0 when no entry exists, so this only stops a removal.
@@ -908,7 +900,7 @@ ex:
         End If
         ' All parsing works on a copy in settings, leaving scripts.ini untouched until the final
         ' write.
-        FileCopy(sSystemRoot + "\GroupPolicy" & "\Machine\Scripts\scripts.ini", Application.StartupPath + "\settings\temp.txt")
+        FileCopy(sSystemRoot + "\GroupPolicy\Machine\Scripts\scripts.ini", Application.StartupPath + "\settings\temp.txt")
         oRead = File.OpenText(Application.StartupPath + "\settings\temp.txt")
         temp = oRead.ReadToEnd()
         oRead.Close()
@@ -963,10 +955,7 @@ ex:
             If instartup = True Then
                 If curline = "" Then
                 Else
-                    If curline = "" Then
-                    Else
-                        StartupWrite.WriteLine(curline)
-                    End If
+                    StartupWrite.WriteLine(curline)
                 End If
 
             End If
@@ -989,7 +978,7 @@ ex:
                 lines = lines + 1
             End If
         Next elem
-        Dim num, num2, j, highest As Integer
+        Dim num, j, highest As Integer
         If entryexists = True Then
             'clean out entries
             oRead = File.OpenText(Application.StartupPath + "\settings\shutdown.txt")
@@ -1035,8 +1024,6 @@ ex:
         num = 0
         oRead = File.OpenText(Application.StartupPath + "\settings\shutdown.txt")
 
-        num2 = 0
-
         'Find the highest numbered item inthe section
         For j = 1 To lines
             curline = oRead.ReadLine
@@ -1044,17 +1031,15 @@ ex:
                 num = num + 1
                 If IsNumeric(Mid(curline, 1, 1)) Then
                     highest = CInt(Val(Mid(curline, 1, 1)))
-                    num2 = j
                 End If
                 If IsNumeric(Mid(curline, 1, 2)) Then
                     highest = CInt(Val(Mid(curline, 1, 2)))
-                    num2 = j
                 End If
             End If
         Next j
         oRead.Close()
         ' The new entry gets the next index, e.g. entries 0 and 1 give 2.
-        nextindex = Val(highest + 1)
+        nextindex = highest + 1
         'Continues even if section is empty
         oRead = File.OpenText(Application.StartupPath + "\settings\shutdown.txt")
         temp = oRead.ReadToEnd
@@ -1112,7 +1097,7 @@ ex:
             ' gpedit.msc is started from the application folder; the message asks the user to
             ' confirm the new entry in the editor.
             System.Diagnostics.Process.Start(Application.StartupPath + "\gpedit.msc")
-            MsgBox("GPedit.msc will now be shown.  Open ""Shutdown"" on the right, click the last entry in Shutdown and then click ""Edit"".  No actual editing is required.  Just click Ok and exit.  All Done!", 4096)
+            MsgBox("GPedit.msc will now be shown.  Open ""Shutdown"" on the right, click the last entry in Shutdown and then click ""Edit"".  No actual editing is required.  Just click Ok and exit.  All Done!", MsgBoxStyle.SystemModal)
         End If
     End Sub
 
@@ -1126,8 +1111,8 @@ ex:
 
         If My.Computer.FileSystem.FileExists(sSystemRoot + "\tasks\overclock") Then
             btngenxml.Text = "Add Task"
-            ' Window style 2 runs schtasks minimized; /f skips its confirmation.
-            Shell("schtasks.exe /delete /TN ""overclock"" /f", 2)
+            ' /f skips schtasks' confirmation.
+            Shell("schtasks.exe /delete /TN ""overclock"" /f", AppWinStyle.MinimizedFocus)
         Else
             btngenxml.Text = "Remove Task"
             oRead = File.OpenText(Application.StartupPath + "\settings\settings.txt")
@@ -1140,15 +1125,11 @@ ex:
                 btngenxml.Text = "Add Task"
             Else
                 ' An empty reply, including Cancel, adds no task.
-                Do
-                    fsb = InputBox("What FSB would you like used on start up?", "", Trim(Str(sbhigh.Value)))
-                    If fsb = "" Then
-                        btngenxml.Text = "Add Task"
-                        Exit Sub
-                    Else
-                        Exit Do
-                    End If
-                Loop
+                fsb = InputBox("What FSB would you like used on start up?", "", Trim(Str(sbhigh.Value)))
+                If fsb = "" Then
+                    btngenxml.Text = "Add Task"
+                    Exit Sub
+                End If
 
                 oWrite = File.CreateText(Application.StartupPath + "\overclock.xml")
                 ' write this to file
@@ -1212,7 +1193,7 @@ ex:
                 oWrite.Close()
                 ' Wait = True keeps the XML file in place until schtasks has read it; it is
                 ' deleted only after that.
-                Shell("schtasks.exe /Create /xml """ + Application.StartupPath + "\overclock.xml"" /TN ""overclock""", 2, True)
+                Shell("schtasks.exe /Create /xml """ + Application.StartupPath + "\overclock.xml"" /TN ""overclock""", AppWinStyle.MinimizedFocus, True)
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\overclock.xml")
             End If
         End If
@@ -1220,14 +1201,12 @@ ex:
     End Sub
 
     Private Sub btnopentask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnopentask.Click
-        oset = sSystemRoot + "\taskschd.msc"
-        System.Diagnostics.Process.Start(oset)
+        System.Diagnostics.Process.Start(sSystemRoot + "\taskschd.msc")
 
     End Sub
 
     Private Sub btnOpenGPO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenGPO.Click
-        oset = Application.StartupPath + "\gpedit.msc"
-        System.Diagnostics.Process.Start(oset)
+        System.Diagnostics.Process.Start(Application.StartupPath + "\gpedit.msc")
     End Sub
 
     ''' <summary>
