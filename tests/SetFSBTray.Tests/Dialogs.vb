@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Answers the modal dialogs (MsgBox, InputBox) that a test's action opens, in turn, so that no
 ''' test waits on one: each answer is a button's text, for an InputBox with "=" and the text to

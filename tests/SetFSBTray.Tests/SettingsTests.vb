@@ -1,8 +1,6 @@
-Imports System.Windows.Forms
-
 ''' <summary>
-''' The settings window's jobs, through the program's own default settings and Tray, opened from
-''' the tray's Settings item as a user does.
+''' The settings window's commands, through the program's own default settings and Tray, opened
+''' from the tray's Settings item as a user does.
 ''' </summary>
 Public Class SettingsTests
     Private Const ClockGen As String = "ICS9LPR310BGLF"

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The tray menu's jobs, through the program's own default Tray, on settings files written here;
-''' what the program ran is read from the stand-ins' records.
+''' The tray menu's commands, through the program's own default Tray, on settings files written
+''' here; what the program ran is read from the stand-ins' records.
 ''' </summary>
 Public Class TrayTests
     Private Const Presets As String = "240,230,220,200,1,E"
